@@ -10,14 +10,18 @@ Public Class ServiceTests
         ReportService.Program.Start("http://localhost:18731/", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "education.sql"))
     End Sub
 
-    <Fact>
-    Public Async Function DataFillGivesTheHeadcountsIntoReportRows() As Task
-        Dim client As New Service() With {.Url = Url}
+    Private Shared Function Fill(url As String, sql As String) As Task(Of DataFillCompletedEventArgs)
+        Dim client As New Service() With {.Url = url}
         Dim done As New TaskCompletionSource(Of DataFillCompletedEventArgs)()
         AddHandler client.DataFillCompleted, Sub(sender, e) done.SetResult(e)
-        client.DataFillAsync("SELECT department, employeeeducation_level AS education, COUNT(*) AS total " &
-                             "FROM employee_education GROUP BY department, employeeeducation_level ORDER BY 1, 2", Nothing)
-        Dim args = Await done.Task
+        client.DataFillAsync(sql, Nothing)
+        Return done.Task
+    End Function
+
+    <Fact>
+    Public Async Function DataFillGivesTheHeadcountsIntoReportRows() As Task
+        Dim args = Await Fill(Url, "SELECT department, employeeeducation_level AS education, COUNT(*) AS total " &
+                              "FROM employee_education GROUP BY department, employeeeducation_level ORDER BY 1, 2")
         Assert.True(args.Result)
         Dim rows = args.dataset.Tables(0).Rows.Cast(Of DataRow)().Select(
             Function(r) New clsEducation() With {.department = r("department"), .education = r("education"), .total = r("total")})
@@ -38,11 +42,7 @@ Public Class ServiceTests
 
     <Fact>
     Public Async Function AFailedCallThrowsInsteadOfReadingAsFalse() As Task
-        Dim client As New Service() With {.Url = "http://localhost:18732/Service.asmx"}
-        Dim done As New TaskCompletionSource(Of DataFillCompletedEventArgs)()
-        AddHandler client.DataFillCompleted, Sub(sender, e) done.SetResult(e)
-        client.DataFillAsync("SELECT 1", Nothing)
-        Dim args = Await done.Task
+        Dim args = Await Fill("http://localhost:18732/Service.asmx", "SELECT 1")
         Assert.Throws(Of Reflection.TargetInvocationException)(Function() args.Result)
         Assert.Throws(Of Reflection.TargetInvocationException)(Function() args.dataset)
     End Function
